@@ -1,0 +1,4 @@
+Partial Class GLUpdtRV
+    Inherits System.Windows.Forms.Form
+
+End Class
