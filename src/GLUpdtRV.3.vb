@@ -19,6 +19,7 @@ Partial Public Class GLUpdtRV
     Private Sub cmdDel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDel.Click
         Dim myAns As Object
         Dim mCurPrd As Boolean
+        misErrors = Nothing
         mCurPrd = ChckPerd(vochdate.Value)
         If mCurPrd = False Then
             myAns = MsgBox("Invalid Date", MsgBoxStyle.OkOnly, "WARNING")
@@ -92,6 +93,7 @@ Partial Public Class GLUpdtRV
         Dim myAns As Object
         Dim mCurPrd As Boolean
 
+        misErrors = Nothing
         ' Totals are recalculated before any check so the grid state is current.
         RefrTotal()
         mCurPrd = ChckPerd(vochdate.Value)
@@ -176,6 +178,7 @@ Partial Public Class GLUpdtRV
             mQuery = mQuery & "cheqno='" & SqlText(cheqno.Text) & "',"
             mQuery = mQuery & "cheqdate='" & Format(cheqdate.Value, sDtQuery) & "',"
             mQuery = mQuery & "cheqdrwn='" & SqlText(cheqdrwn.Text) & "',"
+            mQuery = mQuery & "docname='" & SqlText(docname.Text) & "',"
             ' Saving clears any earlier cancellation of this voucher.
             mQuery = mQuery & "iscancel=0,cancuser='',cancdttm='',"
             mQuery = mQuery & "updtuser='" & SqlText(sUserId) & "',"

@@ -13,6 +13,7 @@ Partial Public Class GLUpdtRV
     Private Sub Datagridupdate1(ByVal M_RowIndex As Double, ByVal MIs_HelpKey As Boolean, ByVal MIsEdit As Boolean)
         If AddMode >= 1 And DataGridView1.ReadOnly = False And DataGridView1.RowCount > 0 Then
             txtMessage.Text = " "
+            mErrMessage = " "
             With DataGridView1
                 If MIs_HelpKey = True Then
                     Select Case UCase(.Columns(.CurrentCell.ColumnIndex).Name)
@@ -202,6 +203,7 @@ Partial Public Class GLUpdtRV
                             End If
                         End If
                 End Select
+                txtMessage.Text = mErrMessage
             End With
             ' The total is recomputed after every cell check or lookup, so it always follows the
             ' grid contents.
@@ -327,10 +329,10 @@ Continues_Update:
             End If
 
 
-            ' Walks back to the last backslash to keep only the file name. "C:\scans\inv 7.pdf"
-            ' gives "inv 7.pdf".
+            ' Walks back to the last backslash or slash to keep only the file name.
+            ' "C:\scans\inv 7.pdf" and "/home/scans/inv 7.pdf" give "inv 7.pdf".
             For intCnt = Len(strFileName) To 1 Step -1
-                If Mid(strFileName, intCnt, 1) = "\" Then
+                If Mid(strFileName, intCnt, 1) = "\" Or Mid(strFileName, intCnt, 1) = "/" Then
                     Exit For
                 End If
                 strFileNameTo = CStr(Mid(strFileName, intCnt, 1)) & strFileNameTo
