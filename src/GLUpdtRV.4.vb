@@ -88,8 +88,9 @@ checkbal:
 
         On Error Resume Next
         With DataGridView1
-            ' The new row's first cell gets the next line number, e.g. 3 existing rows give 4.
-            .Rows.Add(Val(DataGridView1.Rows.Count.ToString) + 1)
+            ' The new row's first cell gets the next line number, e.g. 3 existing rows give 4. The
+            ' empty row for new entries, there while rows may be added, is not counted.
+            .Rows.Add(Val(DataGridView1.Rows.Count.ToString) + IIf(.AllowUserToAddRows, 0, 1))
         End With
         On Error GoTo 0
         DataGridView1.Focus()
