@@ -49,6 +49,7 @@ Public MustInherit Class ScreenTest
     Protected Sub Answer(ByVal action As Action, ParamArray pick() As Action(Of Form))
         Dim queue As New Queue(Of Action(Of Form))(pick)
         Dim handled As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
         Using t As New Timer
             t.Interval = 50
             AddHandler t.Tick,
@@ -60,7 +61,12 @@ Public MustInherit Class ScreenTest
                             Messages.Add(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
                             f.DialogResult = DialogResult.Yes
                         ElseIf queue.Count > 0 Then
-                            queue.Dequeue()(f)
+                            Try
+                                queue.Dequeue()(f)
+                            Catch ex As Exception
+                                failure = ex
+                                f.DialogResult = DialogResult.Cancel
+                            End Try
                         Else
                             f.DialogResult = DialogResult.Cancel
                         End If
@@ -69,6 +75,7 @@ Public MustInherit Class ScreenTest
             t.Start()
             action()
         End Using
+        If failure IsNot Nothing Then Throw failure
     End Sub
 
     ''' <summary>Runs the steps one at a time inside a message loop, as typed keys need.</summary>
