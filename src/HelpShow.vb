@@ -37,6 +37,10 @@ Public Class ADHelp
     Private Sub grdHelp_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grdHelp.CellDoubleClick
         If e.RowIndex >= 0 Then DialogResult = DialogResult.OK
     End Sub
+
+    Private Sub grdHelp_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles grdHelp.KeyDown
+        If e.KeyCode = Keys.Enter Then DialogResult = DialogResult.OK
+    End Sub
 End Class
 
 Public Module HelpLookup
