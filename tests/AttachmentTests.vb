@@ -56,10 +56,8 @@ Public Class AttachmentTests
         Answer(Sub() frm.PickFile.PerformClick(), ChooseFile(picked))
         Assert.Equal("receipt scan.txt", frm.docname.Text)
         Assert.Equal(File.ReadAllText(picked), File.ReadAllText(Path.Combine(sStartupPath, "documents", "receipt scan.txt")))
-        frm.BAdd.PerformClick()
-        TypeCell(0, "acctcode", "4001")
-        TypeCell(0, "amount", "10")
-        Answer(Sub() frm.cmdSav.PerformClick())
+        AddLine("4001", "10")
+        Save()
         Assert.Equal({"Backup File [" & sStartupPath & "\documents\receipt scan.txt] successfully uploaded to ftp......."}, Messages)
         Dim client As New WebClient
         client.Credentials = New NetworkCredential(MFTP_UserName_Docs, MFTP_Password_Docs)
@@ -74,7 +72,7 @@ Public Class AttachmentTests
         Assert.Equal("old.txt", frm.docname.Text)
         frm.cmdEdt.PerformClick()
         frm.cmdClear.PerformClick()
-        Answer(Sub() frm.cmdSav.PerformClick())
+        Save()
         Assert.Equal("", Value("select docname from glmast where vochtype='RV' and vochno='00000002'"))
     End Sub
 
@@ -96,10 +94,8 @@ Public Class AttachmentTests
         ShowScreen()
         frm.cmdNew.PerformClick()
         Assert.False(frm.docname.Visible Or frm.PickFile.Visible Or frm.cmdView.Visible Or frm.cmdClear.Visible)
-        frm.BAdd.PerformClick()
-        TypeCell(0, "acctcode", "4001")
-        TypeCell(0, "amount", "10")
-        Answer(Sub() frm.cmdSav.PerformClick())
+        AddLine("4001", "10")
+        Save()
         Assert.Empty(Messages)
         Assert.Equal("00000003", frm.vochno.Text)
     End Sub

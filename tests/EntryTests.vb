@@ -2,17 +2,6 @@
 Public Class EntryTests
     Inherits ScreenTest
 
-    Private Sub AddLine(ByVal code As String, ByVal amount As String)
-        frm.BAdd.PerformClick()
-        Dim row As Integer = frm.DataGridView1.Rows.Cast(Of DataGridViewRow).Last(Function(r) Not r.IsNewRow).Index
-        TypeCell(row, "acctcode", code)
-        TypeCell(row, "amount", amount)
-    End Sub
-
-    Private Sub Save()
-        Answer(Sub() frm.cmdSav.PerformClick())
-    End Sub
-
     Private Shared Function Lines(ByVal type As String, ByVal no As String) As String
         Return Value("select group_concat(concat(tranno,' ',acctcode,' ',drcrtype,' ',amount) order by tranno separator '|') from gltran where brancode=1 and vochtype='" & type & "' and vochno='" & no & "'")
     End Function

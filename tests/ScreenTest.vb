@@ -116,6 +116,18 @@ Public MustInherit Class ScreenTest
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Adds a grid row with the account code and amount typed in.</summary>
+    Protected Sub AddLine(ByVal code As String, ByVal amount As String)
+        frm.BAdd.PerformClick()
+        Dim row As Integer = frm.DataGridView1.Rows.Cast(Of DataGridViewRow).Last(Function(r) Not r.IsNewRow).Index
+        TypeCell(row, "acctcode", code)
+        TypeCell(row, "amount", amount)
+    End Sub
+
+    Protected Sub Save()
+        Answer(Sub() frm.cmdSav.PerformClick())
+    End Sub
+
     ''' <summary>Clicks a grid cell, as the ">" lookup buttons are clicked.</summary>
     Protected Sub ClickCell(ByVal row As Integer, ByVal column As String)
         With frm.DataGridView1
