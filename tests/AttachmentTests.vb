@@ -4,22 +4,36 @@ Imports System.Net
 ''' <summary>Attachments: pick, upload on save, clear, view; with the FTP server running.</summary>
 Public Class AttachmentTests
     Inherits ScreenTest
+    Implements IClassFixture(Of FtpServer)
 
-    Private Shared ftpServer As Process
+    ''' <summary>
+    ''' Starts the FTP server of the settings when none answers, and stops the one it started once
+    ''' the class's tests are done; a server that was already answering is left alone.
+    ''' </summary>
+    Public Class FtpServer
+        Implements IDisposable
 
-    Public Sub New()
-        Dim address As New Uri(MFTP_HostName_Docs)
-        If ftpServer Is Nothing AndAlso Not Answers(address) Then
+        Private ReadOnly server As Process
+
+        Public Sub New()
+            StartSession({"RV"})
+            Dim address As New Uri(MFTP_HostName_Docs)
+            If Answers(address) Then Return
             Dim dir As String = Path.Combine(Path.GetTempPath(), "gldocs-ftp")
             Directory.CreateDirectory(dir)
-            ftpServer = Process.Start("/usr/bin/python3", "-m pyftpdlib -i " & address.Host & " -p " & address.Port & " -w -d " & dir & " -u " & MFTP_UserName_Docs & " -P " & MFTP_Password_Docs)
-            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() ftpServer.Kill()
+            server = Process.Start("/usr/bin/python3", "-m pyftpdlib -i " & address.Host & " -p " & address.Port & " -w -d " & dir & " -u " & MFTP_UserName_Docs & " -P " & MFTP_Password_Docs)
             For i = 1 To 50
                 If Answers(address) Then Exit For
                 Threading.Thread.Sleep(100)
             Next
-        End If
-    End Sub
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If server Is Nothing Then Return
+            server.Kill()
+            server.WaitForExit()
+        End Sub
+    End Class
 
     Private Shared Function Answers(ByVal address As Uri) As Boolean
         Try
