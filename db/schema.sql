@@ -38,7 +38,7 @@ CREATE TABLE glprojects (
   PRIMARY KEY (brancode, projcode)
 );
 
--- entrdttm and updtdttm hold 'yyyyMMdd hh:mm' text, cancdttm 'yyyy-MM-dd hh:mm' or ''.
+-- entrdttm and updtdttm hold 'yyyyMMdd HH:mm' text, cancdttm 'yyyy-MM-dd HH:mm' or ''.
 CREATE TABLE glmast (
   brancode INT NOT NULL,
   vochtype VARCHAR(2) NOT NULL,

@@ -136,6 +136,7 @@ Partial Public Class GLUpdtRV
         Dim mBranCode As Integer = Val(brancode.Text)
         Dim mBranDesc As String = getitem(dsnCompType, dsnCompStr, "select brandesc from adbranches where brancode=" & Val(brancode.Text) & "")
         cmdSwBranch.Text = mBranCode & " - " & mBranDesc
+        mCorrCode = getitem(dsnCompType, dsnCompStr, "select bankcode from adsetup where brancode=@p0", mBranCode)
         AddMode = Empty
         CurRec = Empty
         Me.InitReco()
@@ -366,7 +367,7 @@ Partial Public Class GLUpdtRV
             cmdDel.Enabled = AlowDel And (CurRec > 0 And isCancel.Visible = False And islocked.Visible = False)
             ' Locked vouchers can still be previewed. Cancelled vouchers cannot.
             cmdPrvw.Enabled = AlowPrnt And (CurRec > 0 And isCancel.Visible = False)
-            cmdCopy.Enabled = (CurRec > 0)
+            cmdCopy.Enabled = AlowAdd And (CurRec > 0)
             cmdSav.Enabled = False
             cmdRev.Enabled = False
             cmdExt.Enabled = True

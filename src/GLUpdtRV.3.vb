@@ -62,7 +62,7 @@ Partial Public Class GLUpdtRV
                 mQuery = "Update glmast set "
                 mQuery = mQuery & "iscancel=1,"
                 mQuery = mQuery & "cancuser='" & SqlText(sUserId) & "',"
-                mQuery = mQuery & "cancdttm='" & Format(Now, "yyyy-MM-dd hh:mm") & "' "
+                mQuery = mQuery & "cancdttm='" & Format(Now, "yyyy-MM-dd HH:mm") & "' "
                 mQuery = mQuery & "Where brancode=" & Val(brancode.Text) & " and  vochtype='" & SqlText(vochtype.Text) & "' and vochno='" & SqlText(vochno.Text) & "' "
                 mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
                 If Len(Trim(mErrMessage)) <= 0 Then
@@ -161,7 +161,7 @@ Partial Public Class GLUpdtRV
             mQuery = mQuery & "iscancel,cancuser,cancdttm,entruser,entrdttm) "
             mQuery = mQuery & "Values(" & Val(brancode.Text) & ",'" & SqlText(vochtype.Text) & "',"
             mQuery = mQuery & "'" & SqlText(Trim(vochno.Text)) & "',"
-            mQuery = mQuery & "0,'','','" & SqlText(sUserId) & "','" & Format(Now, "yyyyMMdd hh:mm") & "'"
+            mQuery = mQuery & "0,'','','" & SqlText(sUserId) & "','" & Format(Now, "yyyyMMdd HH:mm") & "'"
             mQuery = mQuery & ")"
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(mErrMessage)) <= 0 Then
@@ -182,7 +182,7 @@ Partial Public Class GLUpdtRV
             ' Saving clears any earlier cancellation of this voucher.
             mQuery = mQuery & "iscancel=0,cancuser='',cancdttm='',"
             mQuery = mQuery & "updtuser='" & SqlText(sUserId) & "',"
-            mQuery = mQuery & "updtdttm='" & Format(Now, "yyyyMMdd hh:mm") & "' "
+            mQuery = mQuery & "updtdttm='" & Format(Now, "yyyyMMdd HH:mm") & "' "
             mQuery = mQuery & "where brancode=" & Val(brancode.Text) & " and  vochtype='" & SqlText(vochtype.Text) & "' and vochno='" & SqlText(vochno.Text) & "' "
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(mErrMessage)) > 0 Then
@@ -213,7 +213,7 @@ Partial Public Class GLUpdtRV
                         amt = 0
                         If IsDBNull(DataGridView1.Rows(loopvar).Cells("amount").Value) Then
                         Else
-                            amt = Val(Replace(DataGridView1.Rows(loopvar).Cells("amount").Value, ",", ""))
+                            amt = Val(Replace(Convert.ToString(DataGridView1.Rows(loopvar).Cells("amount").Value, ci), ",", ""))
                         End If
                         ' For RV, CR and BR vouchers the entered sign is flipped, so a positive
                         ' amount becomes a credit and a negative one a debit. Other types keep the
@@ -257,13 +257,13 @@ Partial Public Class GLUpdtRV
                         End If
                         ' The amount column always holds the absolute value. Direction is carried
                         ' by drcrtype and drcrsign.
-                        acct_str = acct_str & Math.Abs(amt) & ","
+                        acct_str = acct_str & Str(Math.Abs(amt)) & ","
                         If amt >= 0 Then
                             acct_str = acct_str & "'D',1,"
-                            acct_str = acct_str & amt & ",0,"
+                            acct_str = acct_str & Str(amt) & ",0,"
                         Else
                             acct_str = acct_str & "'C',-1,"
-                            acct_str = acct_str & "0," & Math.Abs(amt) & ","
+                            acct_str = acct_str & "0," & Str(Math.Abs(amt)) & ","
                         End If
                         If IsDBNull(DataGridView1.Rows(loopvar).Cells("projcode").Value) Then
                             acct_str = acct_str & "0,"
@@ -309,13 +309,13 @@ Partial Public Class GLUpdtRV
                     acct_str = acct_str & "'" & SqlText(corrcode.Text) & "',"
                     acct_str = acct_str & "'" & SqlText(vochno.Text) & "',"
                     acct_str = acct_str & "'" & SqlText(Trim(Replace(remarks, "'", ""))) & "',"
-                    acct_str = acct_str & Math.Abs(dbamount - cramount) & ","
+                    acct_str = acct_str & Str(Math.Abs(dbamount - cramount)) & ","
                     If dbamount >= cramount Then
                         acct_str = acct_str & "'C',-1,"
-                        acct_str = acct_str & "0," & Math.Abs(dbamount - cramount) & ","
+                        acct_str = acct_str & "0," & Str(Math.Abs(dbamount - cramount)) & ","
                     Else
                         acct_str = acct_str & "'D',1,"
-                        acct_str = acct_str & Math.Abs(dbamount - cramount) & ",0,"
+                        acct_str = acct_str & Str(Math.Abs(dbamount - cramount)) & ",0,"
                     End If
                     acct_str = acct_str & "0,'','',"
                     acct_str = acct_str & "0);"
@@ -342,7 +342,7 @@ Partial Public Class GLUpdtRV
                 acct_str2 = "update gltran set iscancel=0 "
                 acct_str2 = acct_str2 & "Where brancode=" & Val(brancode.Text) & " and  vochtype='" & SqlText(vochtype.Text) & "' and vochno='" & SqlText(vochno.Text) & "' "
                 mexcess_errMessage = exec_sql(dsnCompType, dsnCompStr, acct_str2)
-                MsgBox(acct_str & " - " & mErrMessage)
+                MsgBox(acct_str & " - " & mErrMessage & " " & mexcess_errMessage)
                 Exit Sub
             End If
             mQuery = "Delete From gltran Where iscancel=1 "

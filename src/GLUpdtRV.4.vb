@@ -320,7 +320,7 @@ checkbal:
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("acctdesc")), " ", dbreader.Rows(ctr).Item("acctdesc")),
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("refno")), " ", dbreader.Rows(ctr).Item("refno")), "",
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("remarks")), " ", dbreader.Rows(ctr).Item("remarks")), "",
-                         Format(rwctr, "#,##0.00"),
+                         rwctr.ToString("#,##0.00", ci),
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("projcode")), " ", dbreader.Rows(ctr).Item("projcode")), "",
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("projdesc")), " ", dbreader.Rows(ctr).Item("projdesc"))}
                     DataGridView1.Rows.Add(cellP)

@@ -108,7 +108,7 @@ Partial Public Class GLUpdtRV
                                 End If
                             End If
                         Else
-                            If Len(Trim(DataGridView1.CurrentRow.Cells("acctcode").Value)) > 0 Then
+                            If Len(Trim(DataGridView1.CurrentRow.Cells("acctcode").Value & "")) > 0 Then
                                 mErrMessage = "Invalid Code, please enter a valid one!"
                                 Beep()
                             End If
@@ -159,9 +159,9 @@ Partial Public Class GLUpdtRV
                             End If
                         End If
                     Case "H_REFNO"
-                        ' CInt needs the row's account code to be numeric. A blank or non-numeric
-                        ' cell raises an error here.
-                        DataGridView1.CurrentRow.Cells("refno").Value = HelpShow("SALES_REFNO", Me.Name, "", "RefNo", CInt(DataGridView1.CurrentRow.Cells("acctcode").Value), "")
+                        ' The row's account code is read through Val, so a blank or non-numeric
+                        ' cell lists the references of account 0.
+                        DataGridView1.CurrentRow.Cells("refno").Value = HelpShow("SALES_REFNO", Me.Name, "", "RefNo", Val(DataGridView1.CurrentRow.Cells("acctcode").Value & ""), "")
                     Case "H_REFDATE"
                         SelectPickDate = False
 
@@ -224,7 +224,7 @@ Partial Public Class GLUpdtRV
             If IsDBNull(DataGridView1.Rows(i).Cells("amount").Value) Then
                 GoTo Continues_Update
             Else
-                TotAmount.Text = Val(TotAmount.Text) + Val(Replace(DataGridView1.Rows(i).Cells("amount").Value, ",", ""))
+                TotAmount.Text = Str(Val(TotAmount.Text) + Val(Replace(Convert.ToString(DataGridView1.Rows(i).Cells("amount").Value, ci), ",", "")))
             End If
 Continues_Update:
         Next i
@@ -271,7 +271,7 @@ Continues_Update:
     Private Sub RefrPrnt(ByVal destout As Integer)
         Dim mImage As String = ""
         TabControl1.SelectedTab = TabPage1
-        Me.Cursor = Cursors.Default
+        Me.Cursor = Cursors.WaitCursor
         mImage = ConvertToHtmlFile()
         Me.Cursor = Cursors.Default
 

@@ -14,12 +14,15 @@ Public Class BrowseTests
     End Sub
 
     <Fact>
-    Public Sub Access_1000_allows_New_but_not_Edit_Delete_or_Print()
+    Public Sub Access_flags_enable_only_the_allowed_buttons()
         StartSession({"RV", "00000002"})
         sAccess = "1000"
         ShowScreen()
-        Assert.True(frm.cmdNew.Enabled)
+        Assert.True(frm.cmdNew.Enabled And frm.cmdCopy.Enabled)
         Assert.False(frm.cmdEdt.Enabled Or frm.cmdDel.Enabled Or frm.cmdPrvw.Enabled)
+        sAccess = "0111"
+        ShowScreen()
+        Assert.False(frm.cmdNew.Enabled Or frm.cmdCopy.Enabled)
     End Sub
 
     <Fact>

@@ -33,6 +33,7 @@ Public Class EntryTests
     <InlineData("RV", "00000003", "0 1001 D 200.00|1 5001 C 200.00")>
     <InlineData("PV", "00000002", "0 1001 C 200.00|1 5001 D 200.00")>
     Public Sub Save_writes_the_voucher_and_shows_it_again(ByVal type As String, ByVal no As String, ByVal stored As String)
+        Afternoon()
         Open(type)
         frm.cmdNew.PerformClick()
         AddLine("5001", "200")
@@ -42,6 +43,8 @@ Public Class EntryTests
         Assert.Equal(no, frm.vochno.Text)
         Assert.Equal(stored, Lines(type, no))
         Assert.Equal("777 ADMIN", Value("select concat(cheqno,' ',entruser) from glmast where vochtype='" & type & "' and vochno='" & no & "'"))
+        IsNow("yyyyMMdd HH:mm", Value("select entrdttm from glmast where vochtype='" & type & "' and vochno='" & no & "'"))
+        IsNow("yyyyMMdd HH:mm", Value("select updtdttm from glmast where vochtype='" & type & "' and vochno='" & no & "'"))
         Assert.True(frm.cmdNew.Enabled And Not frm.cmdSav.Enabled)
         Assert.Equal({"5001", "200.00", "200.00", "ADMIN"}, {Cell(0, "acctcode"), Cell(0, "amount"), frm.TotAmount.Text, frm.entruser.Text})
     End Sub
@@ -103,14 +106,16 @@ Public Class EntryTests
     End Sub
 
     <Fact>
-    Public Sub Edit_replaces_the_lines()
+    Public Sub Edit_replaces_the_lines_in_a_comma_decimal_culture()
         Sql("update glmast set vochdate=curdate() where vochtype='RV' and vochno='00000002'")
+        Globalization.CultureInfo.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Open("RV", "00000002")
         frm.cmdEdt.PerformClick()
-        TypeCell(0, "amount", "600")
+        TypeCell(0, "amount", "600.5")
+        Assert.Equal(550.5.ToString("#,##0.00"), frm.TotAmount.Text)
         Save()
         Assert.Empty(Messages)
-        Assert.Equal("0 1001 D 550.00|1 4001 C 600.00|2 5001 D 50.00", Lines("RV", "00000002"))
+        Assert.Equal("0 1001 D 550.50|1 4001 C 600.50|2 5001 D 50.00", Lines("RV", "00000002"))
     End Sub
 
     <Fact>
@@ -129,10 +134,12 @@ Public Class EntryTests
     <Fact>
     Public Sub Delete_cancels_the_voucher_after_Yes()
         Sql("update glmast set vochdate=curdate() where vochtype='RV' and vochno='00000002'")
+        Afternoon()
         Open("RV", "00000002")
         Answer(Sub() frm.cmdDel.PerformClick())
         Assert.Equal({"Are You Sure, Delete this document ?", "Document Cancelled Seccessfully!"}, Messages)
-        Assert.Equal("1 ADMIN 1", Value("select concat(iscancel,' ',cancuser,' ',cancdttm<>'') from glmast where vochtype='RV' and vochno='00000002'"))
+        Assert.Equal("1 ADMIN", Value("select concat(iscancel,' ',cancuser) from glmast where vochtype='RV' and vochno='00000002'"))
+        IsNow("yyyy-MM-dd HH:mm", Value("select cancdttm from glmast where vochtype='RV' and vochno='00000002'"))
         Assert.Equal("1", Value("select min(iscancel) from gltran where vochtype='RV' and vochno='00000002'"))
         frm.cmdNext.PerformClick()
         frm.cmdNext.PerformClick()

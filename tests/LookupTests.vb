@@ -22,6 +22,7 @@ Public Class LookupTests
         frm.cmdNext.PerformClick()
         Assert.Equal({"00000005", "City Bank Account"}, {frm.vochno.Text, frm.corrdesc.Text})
         frm.cmdNew.PerformClick()
+        Assert.Equal("1002", frm.corrcode.Text)
         Answer(Sub() frm.cmdSwBranch.PerformClick(), PickRow("1"))
         Assert.Equal("2", frm.brancode.Text)
     End Sub
@@ -44,6 +45,8 @@ Public Class LookupTests
         Open("RV")
         frm.cmdNew.PerformClick()
         frm.BAdd.PerformClick()
+        TypeCell(0, "acctcode", "")
+        Answer(Sub() ClickCell(0, "h_refno"))
         frm.DataGridView1.CurrentCell = frm.DataGridView1.Rows(0).Cells("acctcode")
         Answer(Sub() Raise(frm.DataGridView1, "OnKeyDown", New KeyEventArgs(Keys.F2)), PickRow("5002"))
         Assert.Equal({"5002", "Travel Expenses"}, {Cell(0, "acctcode"), Cell(0, "acctdesc")})

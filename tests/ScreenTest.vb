@@ -14,6 +14,8 @@ Public MustInherit Class ScreenTest
     Protected frm As GLUpdtRV
     ''' <summary>The texts of the message boxes answered so far.</summary>
     Protected Messages As New List(Of String)
+    Private ReadOnly Zone As String = Environment.GetEnvironmentVariable("TZ")
+    Private ReadOnly Culture As Globalization.CultureInfo = Globalization.CultureInfo.CurrentCulture
 
     Protected Sub New()
         Dim conn As String = ConfigurationManager.OpenExeConfiguration(GetType(GLUpdtRV).Assembly.Location).AppSettings.Settings("dsnCompStr").Value
@@ -136,11 +138,25 @@ Public MustInherit Class ScreenTest
         End With
     End Sub
 
+    ''' <summary>Puts the clock of this process in the afternoon of the same UTC day, until the test ends.</summary>
+    Protected Shared Sub Afternoon()
+        Environment.SetEnvironmentVariable("TZ", "Etc/GMT" & (-Math.Min(14, 18 - Date.UtcNow.Hour)).ToString("+0;-0"))
+        TimeZoneInfo.ClearCachedData()
+    End Sub
+
+    ''' <summary>Checks that a stored time stamp in the given format is of the last two minutes.</summary>
+    Protected Shared Sub IsNow(ByVal format As String, ByVal stamp As String)
+        Assert.InRange(Date.ParseExact(stamp, format, Nothing), Now.AddMinutes(-2), Now)
+    End Sub
+
     Protected Function Cell(ByVal row As Integer, ByVal column As String) As String
         Return frm.DataGridView1.Rows(row).Cells(column).FormattedValue.ToString
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("TZ", Zone)
+        TimeZoneInfo.ClearCachedData()
+        Globalization.CultureInfo.CurrentCulture = Culture
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
