@@ -47,21 +47,21 @@ Partial Public Class GLUpdtRV
     ''' The form is re-centred in the screen's working area on every resize. Worked example: a
     ''' working-area height of 1040 and a form height of 600 give a Top of 220.
     ''' </summary>
-    Private Sub GLChrtCtrl_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub GLUpdtRV_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         With Screen.FromControl(Me).WorkingArea
             Me.Top = .Top + ((.Height / 2) - (Me.Height / 2))
             Me.Left = .Left + ((.Width / 2) - (Me.Width / 2))
         End With
     End Sub
 
-    Private Sub POUpdtPUR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub GLUpdtRV_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mVersion As String = ""
-        Dim aVersion As String = Me.GetType.Assembly.GetName.Name
-        aVersion = aVersion & ".dll"
+        Dim mDllName As String = Me.GetType.Assembly.GetName.Name
+        mDllName = mDllName & ".dll"
         ' If the DLL is not in sComponentPath, the caption shows "Ver." with nothing after it.
-        If File.Exists(sComponentPath & "\" & aVersion) Then
+        If File.Exists(sComponentPath & "\" & mDllName) Then
             Dim myFileVersionInfo As Object
-            myFileVersionInfo = FileVersionInfo.GetVersionInfo(sComponentPath & "\" & aVersion)
+            myFileVersionInfo = FileVersionInfo.GetVersionInfo(sComponentPath & "\" & mDllName)
             mVersion = myFileVersionInfo.FileVersion.ToString()
         End If
         Me.Text = sMenudesc & " @ " & sCompName & " (" & sUserId & ") Ver. " & mVersion
@@ -120,19 +120,19 @@ Partial Public Class GLUpdtRV
     End Sub
 
     Private Sub cmdSwBranch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSwBranch.Click
-        Dim selVchType As String
-        selVchType = ""
+        Dim selBranCode As String
+        selBranCode = ""
         ' The branch cannot be switched while a voucher is being added or edited.
         If AddMode > 0 Then
             Exit Sub
         End If
-        selVchType = HelpShow("brancode", Me.Name, brancode.Text, "brancode", Val(brancode.Text), "")
+        selBranCode = HelpShow("brancode", Me.Name, brancode.Text, "brancode", Val(brancode.Text), "")
         ' An empty return from HelpShow means nothing was picked, and the current branch is kept.
-        If Len(Trim(selVchType)) <= 0 Then
+        If Len(Trim(selBranCode)) <= 0 Then
             Exit Sub
         End If
         ' Only the form's brancode changes here. sBranCode is left as it was.
-        brancode.Text = selVchType
+        brancode.Text = selBranCode
         Dim mBranCode As Integer = Val(brancode.Text)
         Dim mBranDesc As String = getitem(dsnCompType, dsnCompStr, "select brandesc from adbranches where brancode=" & Val(brancode.Text) & "")
         cmdSwBranch.Text = mBranCode & " - " & mBranDesc

@@ -34,18 +34,18 @@ Partial Public Class GLUpdtRV
         ' Cancellation proceeds only when AddMode is 0.
         If AddMode = Nothing Then
             Dim cur_date, dr As String
-            Dim last_adddate As String
+            Dim last_postdate As String
             cur_date = Format(vochdate.Value, "yyyyMMdd")
             dr = ""
             ' An empty result means nothing has been posted yet, so no date restriction applies.
-            last_adddate = getitem(dsnCompType, dsnCompStr, "select max(postdate) as postdate from adposting ")
-            If IsDBNull(last_adddate) Then
-            ElseIf Len(Trim(last_adddate)) <= 0 Then
+            last_postdate = getitem(dsnCompType, dsnCompStr, "select max(postdate) as postdate from adposting ")
+            If IsDBNull(last_postdate) Then
+            ElseIf Len(Trim(last_postdate)) <= 0 Then
             Else
                 ' Both sides are compared as strings. This orders them correctly only while
                 ' postdate is stored in the same yyyyMMdd form. Vouchers dated on or before the
                 ' last posting are refused.
-                If cur_date <= Trim(last_adddate) Then
+                If cur_date <= Trim(last_postdate) Then
                     myAns = MsgBox("Cannot delete transactions in Posted Period", MsgBoxStyle.OkOnly, "WARNING")
                     misErrors = misErrors + 1
                 End If
@@ -104,14 +104,14 @@ Partial Public Class GLUpdtRV
         If (misErrors > 0) Then Exit Sub
 
         Dim cur_date, dr As String
-        Dim last_adddate As String
+        Dim last_postdate As String
         cur_date = Format(vochdate.Value, "yyyyMMdd")
         dr = ""
-        last_adddate = getitem(dsnCompType, dsnCompStr, "select max(postdate) as postdate from adposting ")
-        If IsDBNull(last_adddate) Then
-        ElseIf Len(Trim(last_adddate)) <= 0 Then
+        last_postdate = getitem(dsnCompType, dsnCompStr, "select max(postdate) as postdate from adposting ")
+        If IsDBNull(last_postdate) Then
+        ElseIf Len(Trim(last_postdate)) <= 0 Then
         Else
-            If cur_date <= Trim(last_adddate) Then
+            If cur_date <= Trim(last_postdate) Then
                 myAns = MsgBox("Cannot delete transactions in Posted Period", MsgBoxStyle.OkOnly, "WARNING")
                 misErrors = misErrors + 1
             End If

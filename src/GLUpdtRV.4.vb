@@ -265,7 +265,7 @@ checkbal:
 
     Private Sub PopDataGridView()
         Dim dbreader As DataTable
-        Dim rwctr As Double
+        Dim mAmount As Double
         Dim cellP() As String
         Dim ctr As Integer
 
@@ -294,23 +294,23 @@ checkbal:
             For ctr = 0 To dbreader.Rows.Count - 1
                 ' Lines with a NULL account code are skipped and do not use up a number.
                 If Not IsDBNull(dbreader.Rows(ctr).Item("acctcode")) Then
-                    rwctr = 0
+                    mAmount = 0
                     If IsDBNull(dbreader.Rows(ctr).Item("amount")) Then
                     Else
-                        rwctr = Val(dbreader.Rows(ctr).Item("amount"))
+                        mAmount = Val(dbreader.Rows(ctr).Item("amount"))
                     End If
                     ' In RV, CR and BR vouchers, debits are shown negative and credits positive.
                     ' In every other type the signs are reversed. For example, a stored debit of
                     ' 500 shows as -500.00 in an RV and as 500.00 in any other type.
                     If vochtype.Text = "RV" Or vochtype.Text = "CR" Or vochtype.Text = "BR" Then
                         If dbreader.Rows(ctr).Item("drcrtype") = "D" Then
-                            rwctr = rwctr * -1
+                            mAmount = mAmount * -1
                         Else
                         End If
                     Else
                         If dbreader.Rows(ctr).Item("drcrtype") = "D" Then
                         Else
-                            rwctr = rwctr * -1
+                            mAmount = mAmount * -1
                         End If
                     End If
                     mtranno += 1
@@ -320,7 +320,7 @@ checkbal:
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("acctdesc")), " ", dbreader.Rows(ctr).Item("acctdesc")),
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("refno")), " ", dbreader.Rows(ctr).Item("refno")), "",
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("remarks")), " ", dbreader.Rows(ctr).Item("remarks")), "",
-                         rwctr.ToString("#,##0.00", ci),
+                         mAmount.ToString("#,##0.00", ci),
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("projcode")), " ", dbreader.Rows(ctr).Item("projcode")), "",
                          VB.IIf(IsDBNull(dbreader.Rows(ctr).Item("projdesc")), " ", dbreader.Rows(ctr).Item("projdesc"))}
                     DataGridView1.Rows.Add(cellP)
@@ -343,20 +343,20 @@ checkbal:
 
     Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         If AddMode < vbNull Then Exit Sub
-        Datagridupdate1(e.RowIndex, False, False)
+        Datagridupdate(e.RowIndex, False, False)
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         If AddMode < vbNull Then Exit Sub
         ' The row is updated after each finished cell edit, but only while edits are allowed.
-        Datagridupdate1(e.RowIndex, False, True)
+        Datagridupdate(e.RowIndex, False, True)
     End Sub
 
     Private Sub DataGridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyDown
         If AddMode < vbNull Then Exit Sub
         Select Case e.KeyCode
             Case Keys.F2
-                Datagridupdate1(0, True, True)
+                Datagridupdate(0, True, True)
         End Select
     End Sub
 

@@ -10,7 +10,7 @@ Partial Public Class GLUpdtRV
     ''' first opens the lookup for the current column. It then validates the current column by name
     ''' and refreshes the total.
     ''' </summary>
-    Private Sub Datagridupdate1(ByVal M_RowIndex As Double, ByVal MIs_HelpKey As Boolean, ByVal MIsEdit As Boolean)
+    Private Sub Datagridupdate(ByVal M_RowIndex As Double, ByVal MIs_HelpKey As Boolean, ByVal MIsEdit As Boolean)
         If AddMode >= 1 And DataGridView1.ReadOnly = False And DataGridView1.RowCount > 0 Then
             txtMessage.Text = " "
             mErrMessage = " "
@@ -248,7 +248,7 @@ Continues_Update:
 
     End Sub
 
-    Private Sub cmdFind_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
+    Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
         TabControl1.SelectedTab = TabPage1
         Dim mStr As String = ""
         mStr = HelpShow("vochno", Me.Name, vochtype.Text, "vochno", Val(brancode.Text), "")
@@ -269,10 +269,10 @@ Continues_Update:
     End Sub
 
     Private Sub RefrPrnt(ByVal destout As Integer)
-        Dim mImage As String = ""
+        Dim mHtml As String = ""
         TabControl1.SelectedTab = TabPage1
         Me.Cursor = Cursors.WaitCursor
-        mImage = ConvertToHtmlFile()
+        mHtml = ConvertToHtml()
         Me.Cursor = Cursors.Default
 
         Dim obj As New ShowHTMLRpt
@@ -281,7 +281,7 @@ Continues_Update:
             .doctype.Text = vochtype.Text
             .docno.Text = vochno.Text
             ' The report is passed as an HTML string, not as a file path.
-            .WebBrowser1.DocumentText = mImage
+            .WebBrowser1.DocumentText = mHtml
             .ShowDialog()
         End With
 

@@ -7,7 +7,7 @@ Partial Public Class GLUpdtRV
     ''' Builds the whole page as one string from the form's current control values and sCompName.
     ''' Nothing is written to disk or sent to a printer here.
     ''' </summary>
-    Private Function ConvertToHtmlFile() As String
+    Private Function ConvertToHtml() As String
         Dim s As String
         s = ""
         Dim sb As New StringBuilder()

@@ -74,7 +74,7 @@ Public Class LookupTests
                    rpt.Close()
                End Sub)
         Assert.Equal("1 RV 00000002", shown)
-        Dim html As String = GetType(GLUpdtRV).GetMethod("ConvertToHtmlFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing)
+        Dim html As String = GetType(GLUpdtRV).GetMethod("ConvertToHtml", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing)
         For Each part As String In {"Sample Trading Co.", "Receipt Voucher", "RV - 1-00000002", "Sales Income", "INV-100", "Bank charges", "-50.00", "450.00"}
             Assert.Contains(part, html)
         Next
