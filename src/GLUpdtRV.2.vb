@@ -14,7 +14,7 @@ Partial Public Class GLUpdtRV
         Select Case CType(msg.WParam.ToInt32(), Keys)
             Case Keys.Enter
                 ' The type name is upper-cased, so "Checkbox" still matches the CheckBox class.
-                Dim active_ctrl = Me.ActiveControl.GetType().Name.Trim().ToString().ToUpper()
+                Dim active_ctrl = Me.ActiveControl.GetType().Name.Trim().ToUpper()
                 Select Case active_ctrl
                     Case ("NumericUpDown").ToUpper
                         SendKeys.Send("{tab}") : Return True
@@ -231,7 +231,6 @@ Partial Public Class GLUpdtRV
 
                         cheqdrwn.Text = IIf(IsDBNull(xst.Rows(0).Item("cheqdrwn")) = True, "", xst.Rows(0).Item("cheqdrwn"))
 
-                        Dim mdocdate As String = Strings.Format(xst.Rows(0).Item("vochdate"), "yyyyMMdd")
                         vochdate.Value = CDate(xst.Rows(0).Item("vochdate"))
                         If IsDBNull(xst.Rows(0).Item("docname")) = True Then
                             docname.Text = ""

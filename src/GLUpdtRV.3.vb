@@ -33,10 +33,9 @@ Partial Public Class GLUpdtRV
 
         ' Cancellation proceeds only when AddMode is 0.
         If AddMode = Nothing Then
-            Dim cur_date, dr As String
+            Dim cur_date As String
             Dim last_postdate As String
             cur_date = Format(vochdate.Value, "yyyyMMdd")
-            dr = ""
             ' An empty result means nothing has been posted yet, so no date restriction applies.
             last_postdate = getitem(dsnCompType, dsnCompStr, "select max(postdate) as postdate from adposting ")
             If IsDBNull(last_postdate) Then
@@ -103,10 +102,9 @@ Partial Public Class GLUpdtRV
         End If
         If (misErrors > 0) Then Exit Sub
 
-        Dim cur_date, dr As String
+        Dim cur_date As String
         Dim last_postdate As String
         cur_date = Format(vochdate.Value, "yyyyMMdd")
-        dr = ""
         last_postdate = getitem(dsnCompType, dsnCompStr, "select max(postdate) as postdate from adposting ")
         If IsDBNull(last_postdate) Then
         ElseIf Len(Trim(last_postdate)) <= 0 Then
@@ -173,7 +171,7 @@ Partial Public Class GLUpdtRV
         End If
         If Len(Trim(mErrMessage)) <= 0 Then
             mQuery = "Update glmast Set "
-            mQuery = mQuery & "vochdate='" & Format(vochdate.Value, sDtQuery).ToString & "',"
+            mQuery = mQuery & "vochdate='" & Format(vochdate.Value, sDtQuery) & "',"
             mQuery = mQuery & "corrcode='" & SqlText(corrcode.Text) & "',"
             mQuery = mQuery & "cheqno='" & SqlText(cheqno.Text) & "',"
             mQuery = mQuery & "cheqdate='" & Format(cheqdate.Value, sDtQuery) & "',"
@@ -239,7 +237,7 @@ Partial Public Class GLUpdtRV
                         acct_str = acct_str & "dramount,cramount,projcode,projdesc,acctcorr,"
                         acct_str = acct_str & "iscancel) "
                         acct_str = acct_str & "Values(" & Val(brancode.Text) & ",'" & SqlText(vochtype.Text) & "','" & SqlText(vochno.Text) & "'," & mtranno & ","
-                        acct_str = acct_str & "'" & Format(vochdate.Value, sDtQuery).ToString & "',"
+                        acct_str = acct_str & "'" & Format(vochdate.Value, sDtQuery) & "',"
                         If IsDBNull(DataGridView1.Rows(loopvar).Cells("acctcode").Value) Then
                             acct_str = acct_str & "'',"
                         Else
@@ -305,7 +303,7 @@ Partial Public Class GLUpdtRV
                     acct_str = acct_str & "dramount,cramount,projcode,projdesc,acctcorr,"
                     acct_str = acct_str & "iscancel) "
                     acct_str = acct_str & "Values(" & Val(brancode.Text) & ",'" & SqlText(vochtype.Text) & "','" & SqlText(vochno.Text) & "'," & mtranno & ","
-                    acct_str = acct_str & "'" & Format(vochdate.Value, sDtQuery).ToString & "',"
+                    acct_str = acct_str & "'" & Format(vochdate.Value, sDtQuery) & "',"
                     acct_str = acct_str & "'" & SqlText(corrcode.Text) & "',"
                     acct_str = acct_str & "'" & SqlText(vochno.Text) & "',"
                     acct_str = acct_str & "'" & SqlText(Trim(Replace(remarks, "'", ""))) & "',"
@@ -336,13 +334,11 @@ Partial Public Class GLUpdtRV
             End If
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, acct_str)
             If Len(Trim(mErrMessage)) > 0 Then
-                Dim acct_str2, mexcess_errMessage As String
-                acct_str2 = ""
-                mexcess_errMessage = ""
+                Dim acct_str2, restore_errMessage As String
                 acct_str2 = "update gltran set iscancel=0 "
                 acct_str2 = acct_str2 & "Where brancode=" & Val(brancode.Text) & " and  vochtype='" & SqlText(vochtype.Text) & "' and vochno='" & SqlText(vochno.Text) & "' "
-                mexcess_errMessage = exec_sql(dsnCompType, dsnCompStr, acct_str2)
-                MsgBox(acct_str & " - " & mErrMessage & " " & mexcess_errMessage)
+                restore_errMessage = exec_sql(dsnCompType, dsnCompStr, acct_str2)
+                MsgBox(acct_str & " - " & mErrMessage & " " & restore_errMessage)
                 Exit Sub
             End If
             mQuery = "Delete From gltran Where iscancel=1 "

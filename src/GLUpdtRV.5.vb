@@ -294,14 +294,10 @@ Continues_Update:
 
     Private Sub PickFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PickFile.Click
         Dim OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
-        Dim retVariant As Object
-        Dim varFileName As Object
         Dim intCnt As Integer
-        Dim intVal As Integer
         ' Set before the dialog opens, so it stays True even when the dialog is cancelled.
         mSaveDoc = True
         Dim strFileName As String = ""
-        Dim strFileNameFrom As String = ""
         Dim strFileNameTo As String
         ' Errors are suppressed only around the file dialog. They are restored below so that a
         ' failing copy still raises.
@@ -335,7 +331,7 @@ Continues_Update:
                 If Mid(strFileName, intCnt, 1) = "\" Or Mid(strFileName, intCnt, 1) = "/" Then
                     Exit For
                 End If
-                strFileNameTo = CStr(Mid(strFileName, intCnt, 1)) & strFileNameTo
+                strFileNameTo = Mid(strFileName, intCnt, 1) & strFileNameTo
             Next
 
             docname.Text = strFileNameTo

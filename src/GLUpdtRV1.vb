@@ -8,8 +8,6 @@ Partial Public Class GLUpdtRV
     ''' Nothing is written to disk or sent to a printer here.
     ''' </summary>
     Private Function ConvertToHtml() As String
-        Dim s As String
-        s = ""
         Dim sb As New StringBuilder()
 
         sb.Append("<html xmlns='http://www.w3.org/1999/xhtml'>")
@@ -211,7 +209,7 @@ Partial Public Class GLUpdtRV
         sb.Append("</td>")
 
         sb.Append("<td align='left' valign='top' style='border: solid 1px blue;'>")
-        sb.Append(txttotamount.Text.ToString)
+        sb.Append(txttotamount.Text)
         sb.Append("</td>")
 
         sb.Append("<td align='right' valign='top' style='border: solid 1px blue;'>")
@@ -247,8 +245,7 @@ Partial Public Class GLUpdtRV
 
         sb.Append("</body>")
         sb.Append("</html>")
-        s = sb.ToString
-        Return s
+        Return sb.ToString
 
     End Function
 End Class
