@@ -67,10 +67,10 @@ Partial Public Class GLUpdtRV
         Me.Text = sMenudesc & " @ " & sCompName & " (" & sUserId & ") Ver. " & mVersion
 
         'set global var for access level of form caller
-        AlowAdd = IIf(Mid(sAccess, 1, 1) = "1", True, False)
-        AlowEdt = IIf(Mid(sAccess, 2, 1) = "1", True, False)
-        AlowDel = IIf(Mid(sAccess, 3, 1) = "1", True, False)
-        AlowPrnt = IIf(Mid(sAccess, 4, 1) = "1", True, False)
+        AlowAdd = Mid(sAccess, 1, 1) = "1"
+        AlowEdt = Mid(sAccess, 2, 1) = "1"
+        AlowDel = Mid(sAccess, 3, 1) = "1"
+        AlowPrnt = Mid(sAccess, 4, 1) = "1"
 
         'Set Initial State on Load
         ActiInit = Empty

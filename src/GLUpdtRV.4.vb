@@ -5,9 +5,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class GLUpdtRV
     Inherits System.Windows.Forms.Form
 
-#Region "Controls Designer"
-#End Region
-
     Private Sub cmdNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNext.Click
         Dim mVochNo As String
         Dim dbreader As DataTable

@@ -11,12 +11,7 @@ Partial Public Class GLUpdtRV
     Dim AddMode As VariantType
     Dim misErrors As VariantType
     Dim mQuery As String
-    Dim MaxCode As VariantType
-    Dim CurrCode As VariantType
     Dim mtranno As Integer
-    Dim dtFindHelpData As DataTable
-    Dim mFindQuery As String
-    Dim mFindCond As String
     Dim mErrMessage As String
     Dim mCurrDate As Date
     Dim mCorrCode As String
